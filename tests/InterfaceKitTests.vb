@@ -71,32 +71,16 @@ Public Class InterfaceKitTests
 
     <Fact>
     Sub DetachClosesTheWindow()
-        Dim window = Open(Of interfacekit_controller.Form1)()
-        Service.Command("detach ifkit")
-        Assert.True(Pump(Function() window.IsDisposed))
+        AssertDetachCloses(Of interfacekit_controller.Form1)("ifkit")
     End Sub
 
     <Fact>
     Sub ErrorShowsItsTextThenClosesTheWindow()
-        Service.Password = "other"
-        Try
-            Dim window As Form = Nothing
-            Dim texts = MessageBoxes(Sub()
-                                         window = Show(Of interfacekit_controller.Form1)()
-                                         Pump(Function() window.IsDisposed)
-                                     End Sub)
-            Assert.Equal({"The service refused the password"}, texts)
-            Assert.True(window.IsDisposed)
-        Finally
-            Service.Password = "pass"
-        End Try
+        AssertErrorShownThenClosed(Of interfacekit_controller.Form1)()
     End Sub
 
     <Fact>
     Sub ClosingClosesTheConnection()
-        Dim window = Open(Of interfacekit_controller.Form1)()
-        Assert.True(Service.Clients.ContainsValue(Service.Ifkit))
-        window.Close()
-        Assert.True(Pump(Function() Not Service.Clients.ContainsValue(Service.Ifkit)))
+        AssertClosingEndsTheConnection(Of interfacekit_controller.Form1)(Service.Ifkit)
     End Sub
 End Class

@@ -49,32 +49,16 @@ Public Class RfidTests
 
     <Fact>
     Sub DetachClosesTheWindow()
-        Dim window = Open(Of rfid_simple.Form1)()
-        Service.Command("detach rfid")
-        Assert.True(Pump(Function() window.IsDisposed))
+        AssertDetachCloses(Of rfid_simple.Form1)("rfid")
     End Sub
 
     <Fact>
     Sub ErrorShowsItsTextThenClosesTheWindow()
-        Service.Password = "other"
-        Try
-            Dim window As Form = Nothing
-            Dim texts = MessageBoxes(Sub()
-                                         window = Show(Of rfid_simple.Form1)()
-                                         Pump(Function() window.IsDisposed)
-                                     End Sub)
-            Assert.Equal({"The service refused the password"}, texts)
-            Assert.True(window.IsDisposed)
-        Finally
-            Service.Password = "pass"
-        End Try
+        AssertErrorShownThenClosed(Of rfid_simple.Form1)()
     End Sub
 
     <Fact>
     Sub ClosingClosesTheConnection()
-        Dim window = Open(Of rfid_simple.Form1)()
-        Assert.True(Service.Clients.ContainsValue(Service.Rfid))
-        window.Close()
-        Assert.True(Pump(Function() Not Service.Clients.ContainsValue(Service.Rfid)))
+        AssertClosingEndsTheConnection(Of rfid_simple.Form1)(Service.Rfid)
     End Sub
 End Class

@@ -55,4 +55,35 @@ Module Stand
     Sub Click(ByVal box As CheckBox)
         GetType(CheckBox).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {EventArgs.Empty})
     End Sub
+
+    ''' <summary>Detaching the device at the service closes the window (R5, K7).</summary>
+    Sub AssertDetachCloses(Of T As {Form, New})(ByVal device As String)
+        Dim window = Open(Of T)()
+        Service.Command("detach " & device)
+        Assert.True(Pump(Function() window.IsDisposed))
+    End Sub
+
+    ''' <summary>A refused password shows the library's text in a message box, then the window closes (R6, K8).</summary>
+    Sub AssertErrorShownThenClosed(Of T As {Form, New})()
+        Service.Password = "other"
+        Try
+            Dim window As Form = Nothing
+            Dim texts = MessageBoxes(Sub()
+                                         window = Show(Of T)()
+                                         Pump(Function() window.IsDisposed)
+                                     End Sub)
+            Assert.Equal({"The service refused the password"}, texts)
+            Assert.True(window.IsDisposed)
+        Finally
+            Service.Password = "pass"
+        End Try
+    End Sub
+
+    ''' <summary>Closing the window closes its connection to the service (R7, K9).</summary>
+    Sub AssertClosingEndsTheConnection(Of T As {Form, New})(ByVal device As DeviceService.Device)
+        Dim window = Open(Of T)()
+        Assert.True(Service.Clients.ContainsValue(device))
+        window.Close()
+        Assert.True(Pump(Function() Not Service.Clients.ContainsValue(device)))
+    End Sub
 End Module
