@@ -5,7 +5,7 @@ Public Class InterfaceKitTests
         Return window.Controls.OfType(Of CheckBox)().Where(Function(b) b.Name = "").ToList()
     End Function
 
-    ''' <summary>The control that the window laid out under name for an input or sensor of that index.</summary>
+    ''' <summary>The box that the window laid out for the input or the sensor of that index.</summary>
     Private Shared Function Laid(Of T As Control)(ByVal window As Form, ByVal index As Integer) As T
         Return window.Controls.OfType(Of T)().Single(Function(c) c.Name = CStr(index))
     End Function
@@ -24,8 +24,9 @@ Public Class InterfaceKitTests
         Assert.Equal({" 8", " 8", " 8", " " & Service.Ifkit.Serial, " " & Service.Ifkit.Version},
                      {"txtNumOutputs", "txtNumInputs", "txtNumSensors", "txtSerialNumber", "txtVersion"}.Select(Function(n) window.Controls(n).Text))
         Assert.Equal(8, Outputs(window).Count)
-        Assert.Equal(8, Enumerable.Range(0, 8).Select(Function(i) Laid(Of CheckBox)(window, i)).Count())
-        Assert.Equal(8, Enumerable.Range(0, 8).Select(Function(i) Laid(Of TextBox)(window, i)).Count())
+        Dim indexes = Enumerable.Range(0, 8).Select(Function(i) CStr(i))
+        Assert.Equal(indexes, window.Controls.OfType(Of CheckBox)().Where(Function(b) b.Name <> "").Select(Function(b) b.Name))
+        Assert.Equal(indexes, window.Controls.OfType(Of TextBox)().Where(Function(t) Not t.Name.StartsWith("txt")).Select(Function(t) t.Name))
         window.Close()
     End Sub
 

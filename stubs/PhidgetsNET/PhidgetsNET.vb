@@ -120,7 +120,7 @@ Public MustInherit Class Phidget
             Loop
         Catch ex As Exception
             If Not closed Then
-                context.Post(Sub() Receive("error", "Could not reach the service at " & host & ":" & port & ": " & ex.Message), Nothing)
+                context.Post(Sub() Receive("error", "The connection to the service at " & host & ":" & port & " failed: " & ex.Message), Nothing)
             End If
         End Try
     End Sub
