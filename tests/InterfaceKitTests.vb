@@ -72,7 +72,7 @@ Public Class InterfaceKitTests
 
     <Fact>
     Sub DetachClosesTheWindow()
-        AssertDetachCloses(Of interfacekit_controller.Form1)("ifkit")
+        AssertDetachCloses(Of interfacekit_controller.Form1)(Service.Ifkit)
     End Sub
 
     <Fact>

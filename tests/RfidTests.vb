@@ -49,7 +49,7 @@ Public Class RfidTests
 
     <Fact>
     Sub DetachClosesTheWindow()
-        AssertDetachCloses(Of rfid_simple.Form1)("rfid")
+        AssertDetachCloses(Of rfid_simple.Form1)(Service.Rfid)
     End Sub
 
     <Fact>

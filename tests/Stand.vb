@@ -56,11 +56,12 @@ Module Stand
         GetType(CheckBox).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {EventArgs.Empty})
     End Sub
 
-    ''' <summary>Detaching the device at the service closes the window (R5, K7).</summary>
-    Sub AssertDetachCloses(Of T As {Form, New})(ByVal device As String)
+    ''' <summary>Detaching the device at the service closes the window and its connection (R5, K7).</summary>
+    Sub AssertDetachCloses(Of T As {Form, New})(ByVal device As DeviceService.Device)
         Dim window = Open(Of T)()
-        Service.Command("detach " & device)
+        Service.Command("detach " & device.Name)
         Assert.True(Pump(Function() window.IsDisposed))
+        Assert.True(Pump(Function() Not Service.Clients.ContainsValue(device)))
     End Sub
 
     ''' <summary>A refused password shows the library's text in a message box, then the window closes (R6, K8).</summary>

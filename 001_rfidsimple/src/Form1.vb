@@ -46,9 +46,7 @@ Public Class Form1
     End Sub
 
     Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        If RFID1.IsAttached = True Then
-            RFID1.Close()
-        End If
+        RFID1.Close()
     End Sub
 
     Private Sub RFID1_Error(ByVal sender As Object, ByVal e As PhidgetsNET.ErrorEventArgs) Handles RFID1.Error

@@ -69,14 +69,12 @@ Public Class Form1
     End Sub
 
     Private Sub IFK_Detach(ByVal sender As System.Object, ByVal e As PhidgetsNET.DetachEventArgs) Handles IFK.Detach
-        ' Closing raises FormClosing, which skips Close once the board is no longer attached.
+        ' Closing raises FormClosing, which closes the connection that is still open after the detach.
         Me.Close()
     End Sub
 
     Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        If IFK.IsAttached() Then
-            IFK.Close()
-        End If
+        IFK.Close()
     End Sub
 
 

@@ -133,8 +133,8 @@ Public MustInherit Class Phidget
                 attached = True
                 RaiseEvent Attach(Me, New AttachEventArgs())
             Case "detach"
-                ' The stand-in service has no attach after a detach, so the connection ends here.
-                Close()
+                ' The connection stays open after a detach; only Close ends it.
+                attached = False
                 RaiseEvent Detach(Me, New DetachEventArgs())
             Case "error"
                 RaiseEvent [Error](Me, New ErrorEventArgs(rest))
