@@ -99,7 +99,7 @@ Public Class Form1
     End Sub
 
 
-    Private Sub IFK_SensorChange1(ByVal sender As System.Object, ByVal e As PhidgetsNET.SensorChangeEventArgs) Handles IFK.SensorChange
+    Private Sub IFK_SensorChange(ByVal sender As System.Object, ByVal e As PhidgetsNET.SensorChangeEventArgs) Handles IFK.SensorChange
         sensor_textboxes(e.getIndex()).Text = e.getSensorValue().ToString()
     End Sub
 End Class
