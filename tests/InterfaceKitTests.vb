@@ -1,4 +1,4 @@
-' One test a job of the InterfaceKit window (K1 to K9), against the stand-in service.
+' One test a job of the InterfaceKit window, against the stand-in service.
 Public Class InterfaceKitTests
     ''' <summary>The boxes that the window laid out for the digital outputs, in index order.</summary>
     Private Shared Function Outputs(ByVal window As Form) As List(Of CheckBox)

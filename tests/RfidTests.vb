@@ -1,4 +1,4 @@
-' One test a job of the RFID reader window (R1 to R7), against the stand-in service.
+' One test a job of the RFID reader window, against the stand-in service.
 Public Class RfidTests
     Private Shared Function Box(ByVal window As Form, ByVal name As String) As CheckBox
         Return DirectCast(window.Controls(name), CheckBox)

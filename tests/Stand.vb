@@ -56,7 +56,7 @@ Module Stand
         GetType(CheckBox).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {EventArgs.Empty})
     End Sub
 
-    ''' <summary>Detaching the device at the service closes the window and its connection (R5, K7).</summary>
+    ''' <summary>Detaching the device at the service closes the window and its connection.</summary>
     Sub AssertDetachCloses(Of T As {Form, New})(ByVal device As DeviceService.Device)
         Dim window = Open(Of T)()
         Service.Command("detach " & device.Name)
@@ -64,7 +64,7 @@ Module Stand
         Assert.True(Pump(Function() Not Service.Clients.ContainsValue(device)))
     End Sub
 
-    ''' <summary>A refused password shows the library's text in a message box, then the window closes (R6, K8).</summary>
+    ''' <summary>A refused password shows the library's text in a message box, then the window closes.</summary>
     Sub AssertErrorShownThenClosed(Of T As {Form, New})()
         Service.Password = "other"
         Try
@@ -80,7 +80,7 @@ Module Stand
         End Try
     End Sub
 
-    ''' <summary>Closing the window closes its connection to the service (R7, K9).</summary>
+    ''' <summary>Closing the window closes its connection to the service.</summary>
     Sub AssertClosingEndsTheConnection(Of T As {Form, New})(ByVal device As DeviceService.Device)
         Dim window = Open(Of T)()
         Assert.True(Service.Clients.ContainsValue(device))
