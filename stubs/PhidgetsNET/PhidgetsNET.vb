@@ -146,10 +146,6 @@ Public MustInherit Class Phidget
     ''' <summary>Raises the event of a message that only this kind of device sends.</summary>
     Protected MustOverride Sub OnDeviceEvent(ByVal kind As String, ByVal words() As String)
 
-    Public Function IsAttached() As Boolean
-        Return attached
-    End Function
-
     Public Function GetSerialNumber() As Integer
         Return CInt(facts(0))
     End Function
